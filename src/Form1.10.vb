@@ -411,7 +411,7 @@ Partial Public Class Form1
         DapiSpeak(" End Of List ", 5000)
         Me.Enabled = True
     End Sub
-    Dim z, s, aa, ay, az As DateTime
+    Dim z, s, aa, ay, az, q, r, t, u, w, x, y, ao, ap, aq, ar, at, av, aw, ax As DateTime
 
     Private Sub CB_AntiBlitz_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_AntiBlitz.CheckedChanged
         If CB_AntiBlitz.Checked Then

@@ -94,4 +94,47 @@ Partial Public Class Form1
 
 #End Region
 
+    ''' <summary>
+    ''' The macros file holds MacroArray as the BinaryFormatter writes it.
+    ''' </summary>
+    Private Function LoadMacrosFromfile(ByVal filename As String)
+        Dim stream As New System.IO.FileStream(filename, System.IO.FileMode.Open)
+        Try
+            MacroArray = CType(New BinaryFormatter().Deserialize(stream), String())
+        Finally
+            stream.Close()
+        End Try
+    End Function
+
+    Private Function SaveMacrostofile(ByVal filename As String)
+        Dim stream As New System.IO.FileStream(filename, System.IO.FileMode.Create)
+        Try
+            Dim formatter As New BinaryFormatter()
+            formatter.Serialize(stream, MacroArray)
+        Finally
+            stream.Close()
+        End Try
+    End Function
+
+    Private Function ToolTipText(ByVal number As Integer) As String
+        Return MacroArray(number)
+    End Function
+
+    ''' <summary>
+    ''' Each line of the macro is spoken as one chat line, interval ms apart. Empty lines, and so an
+    ''' empty macro, say nothing.
+    ''' </summary>
+    Private Function SayMacro(ByVal number As Integer)
+        Dim line As String
+        Dim tim As Date
+        For Each line In Split(Replace(MacroArray(number) & "", vbCrLf, vbLf), vbLf)
+            If line <> "" Then
+                tim = Now
+                DapiSpeak(line, 5000)
+                Do Until Now.Subtract(tim).TotalMilliseconds >= interval
+                Loop
+            End If
+        Next
+    End Function
+
 End Class

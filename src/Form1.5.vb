@@ -486,4 +486,53 @@ Partial Public Class Form1
         End If
     End Function
 
+    ''' <summary>
+    ''' Adds each named entry of one points table into another: a name already there adds up, a
+    ''' new name takes the first empty slot. The tables are then re-sorted.
+    ''' </summary>
+    Private Function AddPointsTo(ByVal names() As String, ByVal points() As Int32, ByVal tonames() As String, ByVal topoints() As Int32)
+        Dim i, j As Integer
+        For i = 0 To names.Length - 1
+            If names(i) <> "" Then
+                j = Array.IndexOf(tonames, names(i))
+                If j = -1 Then
+                    j = Array.IndexOf(tonames, Nothing)
+                    tonames(j) = names(i)
+                End If
+                topoints(j) = topoints(j) + points(i)
+            End If
+        Next
+        ReSort_Points()
+    End Function
+    Private Function roundtoday2()
+        AddPointsTo(myarround, myarround2, myarrday, myarrday2)
+    End Function
+    Private Function say_roundpoints()
+        say_points(0)
+    End Function
+    Private Function say_daypoints()
+        say_points(1)
+    End Function
+    ''' <summary>
+    ''' Speaks one sorted table, 0 round, 1 day or 2 month, as "name - points" lines spaced by
+    ''' interval, between a heading and an end-of-list line.
+    ''' </summary>
+    Private Function say_points(ByVal arrayindex As Integer)
+        Dim headings() As String = {"this Round", "Today", "this Month"}
+        Dim i As Integer
+        Dim tim As Date = Now
+        DapiSpeak(" ** The Points for " & headings(arrayindex) & " are ** ", 5000)
+        For i = 0 To TBArray(arrayindex).Length - 1
+            If TBArray(arrayindex).GetValue(i) <> Nothing Then
+                Do Until Now.Subtract(tim).TotalMilliseconds >= interval
+                Loop
+                tim = Now
+                DapiSpeak(TBArray(arrayindex).GetValue(i).ToString & " - " & TBArray2(arrayindex).GetValue(i).ToString, 5000)
+            End If
+        Next
+        Do Until Now.Subtract(tim).TotalMilliseconds >= interval
+        Loop
+        DapiSpeak(" ** End of List ** ", 5000)
+    End Function
+
 End Class

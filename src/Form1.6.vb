@@ -197,7 +197,7 @@ Partial Public Class Form1
 
             RichTextBox1.Clear()
             va = New [String](Chr(0), 32678)
-            RichTextBox1.Text = DapiGetText(va, Len(va), 5000)
+            RichTextBox1.Text = Replace(DapiGetText(va, Len(va), 5000), vbCrLf, vbLf)
 
             ' Under 5 characters is treated as no log yet, so the log is read again.
             While RichTextBox1.TextLength < 5 And x = 0
@@ -206,7 +206,7 @@ Partial Public Class Form1
                     MsgBox("VZones is not running")
                     x = 1
                 Else
-                    RichTextBox1.Text = DapiGetText(va, Len(va), 5000)
+                    RichTextBox1.Text = Replace(DapiGetText(va, Len(va), 5000), vbCrLf, vbLf)
                 End If
                 timF = Now
                 TheTimeSpan = timF.Subtract(tim)
@@ -566,7 +566,7 @@ Partial Public Class Form1
         Dim TheTimeSpan As TimeSpan
         Dim Tie_Minst, Tie_Minfin, Tie_Colon, Tie_Num, Tie_Who2 As Integer
         Dim Tie_Who1 As String
-        Dim Tie_Msg As String
+        Dim Tie_Msg As Object
         Dim setme As Object
         Static tim, timF As Date
 
@@ -574,7 +574,7 @@ Partial Public Class Form1
         Array.Clear(GetText, 0, GetText.Length)
         Array.Clear(GetTextPick, 0, GetTextPick.Length)
         setme = New [String](Chr(0), 32678)
-        RichTextBox1.Text = DapiGetText(setme, Len(setme), 1500)
+        RichTextBox1.Text = Replace(DapiGetText(setme, Len(setme), 1500), vbCrLf, vbLf)
 
         If RichTextBox1.TextLength < 5 Then
             MsgBox("DapiTimeOut... Please Try again")

@@ -268,7 +268,7 @@ still_open:
 
       ' Collect all the chat lines from VZones
       Dim dummystring As New String(Chr(0), 32678)
-      RichTextBox1.Text = DapiGetText(dummystring, Len(dummystring), 5000)
+      RichTextBox1.Text = Replace(DapiGetText(dummystring, Len(dummystring), 5000), vbCrLf, vbLf)
 
       ' Error if no chat collected
       If RichTextBox1.TextLength < 5 Then

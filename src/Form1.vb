@@ -199,16 +199,14 @@ Partial Public Class Form1
     ''' no calling convention given these calls use stdcall, and a Boolean result is read as a
     ''' 4-byte Win32 BOOL, where any nonzero value counts as True.
     ''' </summary>
-    Private Declare Ansi Function DapiStart Lib "vzdapi.dll" (ByRef AppName As String) As Boolean
+    Private Declare Ansi Function DapiStart Lib "vzdapi.dll" (ByVal AppName As String) As Boolean
     Private Declare Ansi Function DapiStop Lib "vzdapi.dll" () As Integer
     Private Declare Ansi Function DapiIsVZThere Lib "vzdapi.dll" () As Boolean
     ''' <summary>
-    ''' The returned text is turned into a new managed String from the native ANSI pointer. Changes
-    ''' made to Buffer by the library come back only because it is passed ByRef.
+    ''' The returned text is turned into a new managed String from the native ANSI pointer. Buffer is
+    ''' passed ByVal, so changes the library makes to it do not come back; only the result is read.
     ''' </summary>
-    Private Declare Ansi Function DapiGetText Lib "vzdapi.dll" (ByRef Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
-    Private Declare Ansi Function DapiSpeak Lib "vzdapi.dll" (ByRef txt As String, ByVal Timeout As Integer) As Boolean
-    Private Declare Ansi Function DapiESP Lib "vzdapi.dll" (ByRef Avatar As String, ByRef txt As String, ByVal Timeout As Integer) As Boolean
+    Private Declare Ansi Function DapiGetText Lib "vzdapi.dll" (ByVal Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
     ''' <summary>
     ''' GetWindow returns IntPtr.Zero when the requested window does not exist, so check for a zero
     ''' result before using the handle. This call takes no strings, so Ansi has no effect here.
