@@ -535,4 +535,79 @@ Partial Public Class Form1
         DapiSpeak(" ** End of List ** ", 5000)
     End Function
 
+    ''' <summary>
+    ''' Round, Day, Month and WBW bring their table to the front of the Total Points box. A
+    ''' disabled points button marks which table is selected.
+    ''' </summary>
+    Private Sub Button_points_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_pointsRound.Click, Button_pointsday.Click, Button_pointsmonth.Click, Button_pointsWBW.Click
+        Dim buttons() As Button = {Button_pointsRound, Button_pointsday, Button_pointsmonth, Button_pointsWBW}
+        Dim boxes() As RichTextBox = {rtb_pointsround, rtb_pointsday, rtb_pointsmonth, RTB_weekbyweek}
+        Dim i As Integer
+        For i = 0 To 3
+            buttons(i).Enabled = Not (buttons(i) Is sender)
+            If buttons(i) Is sender Then
+                boxes(i).BringToFront()
+                If i < 3 Then PointsLists()(i).BringToFront()
+            End If
+        Next
+    End Sub
+    Private Function PointsLists() As ComboBox()
+        Return New ComboBox() {CB_Pointsround, CB_Pointsday, CB_Pointsmonth}
+    End Function
+    ''' <summary>
+    ''' The selected table: 0 round, 1 day, 2 month, 3 week by week.
+    ''' </summary>
+    Private Function ShownTable() As Integer
+        If Button_pointsday.Enabled = False Then Return 1
+        If Button_pointsmonth.Enabled = False Then Return 2
+        If Button_pointsWBW.Enabled = False Then Return 3
+        Return 0
+    End Function
+    Private Sub CB_Points_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_Pointsround.SelectedIndexChanged, CB_Pointsday.SelectedIndexChanged, CB_Pointsmonth.SelectedIndexChanged
+        Dim table As Integer = Array.IndexOf(PointsLists(), sender)
+        ' The Show functions rebuild the lists and raise this with nothing picked.
+        If sender.SelectedIndex > -1 Then
+            NUD_pointschange.Value = TBArray2(table).GetValue(Array.IndexOf(TBArray(table), sender.SelectedItem))
+        End If
+    End Sub
+    Private Sub Button_changepoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_changepoints.Click
+        Dim tablenames() As String = {"This Rounds", "Todays", "This Months"}
+        Dim table As Integer = ShownTable()
+        Dim slot As Integer = -1
+        If table < 3 AndAlso PointsLists()(table).SelectedIndex > -1 Then
+            slot = Array.IndexOf(TBArray(table), PointsLists()(table).SelectedItem)
+        End If
+        If slot > -1 Then
+            DapiSpeak(tablenames(table) & " Points for " & TBArray(table).GetValue(slot) & " have been Manually Changed from " & TBArray2(table).GetValue(slot).ToString & " to " & NUD_pointschange.Value.ToString, 5000)
+            TBArray2(table).SetValue(CInt(NUD_pointschange.Value), slot)
+            ReSort_Points()
+        Else
+            MsgBox("No Avatar Selected")
+        End If
+    End Sub
+    Private Sub Button_addpoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_addpoints.Click
+        ' Month points grow through Add to Month, so any other table takes the day's.
+        If ShownTable() = 0 Then
+            Manual_add_round()
+        Else
+            Manual_add_score_day()
+        End If
+    End Sub
+    Private Sub Button_saypoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_saypoints.Click
+        If ShownTable() < 3 Then say_points(ShownTable())
+    End Sub
+    Private Sub button_movepoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_movepoints.Click
+        AddPointsTo(myarrday, myarrday2, myarrmonth, myarrmonth2)
+    End Sub
+    Private Sub Button_Loadpoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Loadpoints.Click
+        Dim dialog As New OpenFileDialog
+        dialog.ShowDialog()
+        loadpointsfile(dialog.FileName)
+    End Sub
+    Private Sub Button_savepoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_savepoints.Click
+        Dim dialog As New SaveFileDialog
+        dialog.ShowDialog()
+        savePointsfile(dialog.FileName)
+    End Sub
+
 End Class

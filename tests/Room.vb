@@ -79,7 +79,8 @@ Public Class Room
         AddHandler timer.Tick, Sub()
                                    For Each open As Form In Application.OpenForms
                                        If open.GetType().Name.Contains("MessageBox") Then
-                                           seen.Add(String.Join(" ", From c As Control In open.Controls Select c.Text))
+                                           ' Mono's message box draws its text itself and keeps it in a field.
+                                           seen.Add(String.Join(" ", From f In open.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Where f.FieldType Is GetType(String) Select f.GetValue(open)))
                                            For Each c As Control In open.Controls
                                                If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = answer Then CType(c, Button).PerformClick()
                                            Next
