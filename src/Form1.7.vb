@@ -488,7 +488,7 @@ Partial Public Class Form1
             End If
         Next
         Try
-            RTB_FileTemp.Text = Encrypt(str, "BACKUP_KEY_PLACEHOLDER")
+            RTB_FileTemp.Text = Encrypt(str, "jdn82pmdemn92")
             ' Overwrites the same file every time. A failure is reported only when CB_BackupFail
             ' is checked and is otherwise silent.
             RTB_FileTemp.SaveFile(recoverpath + "\Blitz21Host.hbu", RichTextBoxStreamType.PlainText)
