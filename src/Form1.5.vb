@@ -73,7 +73,8 @@ Partial Public Class Form1
 
     End Function
     Private Function LoadSettings()
-        RTB_Settings.LoadFile(recoverpath & "\Blitz21Host.hsf", RichTextBoxStreamType.PlainText)
+        ' Read as text: Mono's LoadFile drops the last line break that the keys below are matched with.
+        RTB_Settings.Text = File.ReadAllText(recoverpath & "\Blitz21Host.hsf")
         Dim myStart As Integer
         Dim mymid As Integer
         myStart = InStr(RTB_Settings.Text, vbLf & "Text Speed = ")
@@ -218,7 +219,8 @@ Partial Public Class Form1
     Private Function loadpointsfile(ByVal filename As String)
         RTB_Points.Clear()
         If filename <> "" Then
-            RTB_Points.LoadFile(filename, RichTextBoxStreamType.PlainText)
+            ' Read as text: Mono's LoadFile drops the last line break that ends the last entry.
+            RTB_Points.Text = File.ReadAllText(filename)
             Dim mystart As Integer
             Dim mypos As Integer
             Dim myend As Integer

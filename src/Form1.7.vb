@@ -1,8 +1,10 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function DapiSpeak Lib "vzdapi.dll" Alias "DapiSpeak" (ByVal txt As String, ByVal Timeout As Integer) As Boolean
-    Private Declare Function DapiESP Lib "vzdapi.dll" Alias "DapiESP" (ByVal Avatar As String, ByVal txt As String, ByVal Timeout As Integer) As Boolean
+    ' A Declare's ByVal String is copied back after the call, which Mono cannot do for text that
+    ' is not ASCII, such as an encoded deal; LPStr passes the text one way only.
+    Private Declare Function DapiSpeak Lib "vzdapi.dll" Alias "DapiSpeak" (<MarshalAs(UnmanagedType.LPStr)> ByVal txt As String, ByVal Timeout As Integer) As Boolean
+    Private Declare Function DapiESP Lib "vzdapi.dll" Alias "DapiESP" (<MarshalAs(UnmanagedType.LPStr)> ByVal Avatar As String, <MarshalAs(UnmanagedType.LPStr)> ByVal txt As String, ByVal Timeout As Integer) As Boolean
 
 #Region "Tie Breaker"
     Private Sub Button_PickNumber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_PickNumber.Click

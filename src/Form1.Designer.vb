@@ -431,6 +431,7 @@ Partial Public Class Form1
         Me.RTB_Points.Size = New System.Drawing.Size(72, 64)
         Me.RTB_Points.TabIndex = 8
         Me.RTB_Points.Text = ""
+        Me.RTB_Points.WordWrap = False
         '
         'Label2
         '
@@ -1119,6 +1120,7 @@ Partial Public Class Form1
         Me.RTB_Settings.Size = New System.Drawing.Size(88, 32)
         Me.RTB_Settings.TabIndex = 72
         Me.RTB_Settings.Text = ""
+        Me.RTB_Settings.WordWrap = False
         '
         'MainMenu1
         '
