@@ -77,4 +77,21 @@ Public Class PointsTests
             Assert.Equal(4, Form1.myarrday2(Array.IndexOf(Form1.myarrday, "Ann")))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ListTopPlayersSpeaksTodaysTopAndEveryoneTiedAtTheCut()
+        Using room As New Room()
+            room.Form.Button_pointsday.PerformClick()
+            For Each entry In {Tuple.Create("Ann", 50), Tuple.Create("Bob", 40), Tuple.Create("Cy", 30), Tuple.Create("Dee", 30), Tuple.Create("Eve", 10)}
+                AddToday(room, entry.Item1, entry.Item2)
+            Next
+            Dim since As Integer = room.ChatLength()
+            room.Form.MI_ListTopPlayers.PerformClick()
+            Dim said As String() = room.Chat(since).Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.Equal("Host: The Top 3 Players for today are", said(0))
+            Assert.Equal(New String() {"Host: Ann - 50", "Host: Bob - 40"}, said.Skip(1).Take(2).ToArray())
+            Assert.Equal(New String() {"Host: Cy - 30", "Host: Dee - 30"}, said.Skip(3).Take(2).OrderBy(Function(line) line).ToArray())
+            Assert.Equal("Host:  ** End of List ** ", said(5))
+        End Using
+    End Sub
 End Class

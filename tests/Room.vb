@@ -33,8 +33,10 @@ Public Class Room
         Form = New Form1()
         Form.Show()
         Application.DoEvents()
-        Form.delay_num.SelectedIndex = 0
-        Form.delay_ESP.SelectedIndex = 0
+        If Not File.Exists("Blitz21Host.hsf") Then
+            Form.delay_num.SelectedIndex = 0
+            Form.delay_ESP.SelectedIndex = 0
+        End If
     End Sub
 
     Public ReadOnly Property ChatFile As String
@@ -67,6 +69,37 @@ Public Class Room
         Next
         If players.Length > 0 Then Form.Button_GetRegs.PerformClick()
     End Sub
+
+    ''' <summary>Deals the round's cards with no countdown.</summary>
+    Public Sub Deal()
+        Form.NUD_CountDown.Value = 0
+        Form.Button_DealCards.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Starts the round's timer, lets the players' replies arrive and brings the timer to its
+    ''' last tick, then waits for the round to be scored.
+    ''' </summary>
+    Public Sub PlayRound(ByVal ParamArray replies() As String)
+        Form.Button_StartTimer.PerformClick()
+        Say(replies)
+        Form1.TimerTime = 1
+        WaitFor(Function() Form.Button_DealCards.Text = "Next Round")
+    End Sub
+
+    Public Shared Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim until As Date = Now.AddSeconds(15)
+        Do Until condition() OrElse Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.True(condition())
+    End Sub
+
+    ''' <summary>The list's rows as "name 21s busts total21s totalbusts".</summary>
+    Public Function Rows() As String()
+        Return (From item As ListViewItem In Form.ListView1.Items Select String.Join(" ", item.Text, item.SubItems(1).Text, item.SubItems(2).Text, item.SubItems(4).Text, item.SubItems(5).Text)).ToArray()
+    End Function
 
     ''' <summary>
     ''' Runs an action that opens message boxes, answering each with the button whose text is
