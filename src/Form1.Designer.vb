@@ -617,6 +617,7 @@ Partial Public Class Form1
         '
         'Button_TieBreaker
         '
+        Me.Button_TieBreaker.ContextMenu = Me.CM_TieBreaker
         Me.Button_TieBreaker.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Button_TieBreaker.Location = New System.Drawing.Point(88, 128)
         Me.Button_TieBreaker.Name = "Button_TieBreaker"

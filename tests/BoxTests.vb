@@ -46,7 +46,7 @@ Public Class BoxTests
             since = room.ChatLength()
             room.Form.Button_NeedsToAnswer.PerformClick()
             Assert.Equal("Host: Checking Who Still needs to Send in a Number" & vbCrLf & "Host: Bob" & vbCrLf & "Host:  ++ End Of List ++ " & vbCrLf, room.Chat(since))
-            room.Form.MenuItem1.PerformClick()
+            room.Form.Button_TieBreaker.ContextMenu.MenuItems(0).PerformClick()
             Assert.EndsWith("ESP to Bob: TieBreaker - Please ESP me a Number between 1 & 100" & vbCrLf, room.Chat())
             room.Say("ESP from Bob: 40")
             room.Form.Button_GetNumbers.PerformClick()
