@@ -232,10 +232,10 @@ Partial Public Class Form1
                     End While
                     e = d
                     ' Moves d to the last line feed found before A, so the host's line starts just
-                    ' after d.
+                    ' after d. The search also ends when no line feed follows d.
                     While e < A
                         e = InStr(d + 1, RichTextBox1.Text, Chr(10))
-                        If e < A Then d = e
+                        If e > 0 And e < A Then d = e Else e = A
                     End While
                     e = InStr(d + 1, RichTextBox1.Text, ": ")
                     ' Chat lines have the form "Name: text", so the host name is everything up to
@@ -614,11 +614,14 @@ Partial Public Class Form1
                     Tie_Who1 = Mid(RichTextBox1.Text, Tie_Minst + 9, Tie_Colon - Tie_Minst - 9)
 
                     Tie_Minfin = InStr(Tie_Colon, RichTextBox1.Text, vbLf)
+                    ' With no line feed after the last message, the message runs to the end.
+                    If Tie_Minfin < 1 Then Tie_Minfin = RichTextBox1.TextLength + 1
                     Tie_Msg = Mid(RichTextBox1.Text, Tie_Colon + 2, Tie_Minfin - Tie_Colon - 2)
 
                     ' All digits in the message are joined, so "4 or 2" reads as 42. Values
-                    ' outside 1 to 100, or messages with no digits, are ignored.
-                    Tie_Num = MakeNumber(Tie_Msg)
+                    ' outside 1 to 100, or messages with no digits, are ignored; a number too long
+                    ' for an Integer reads as 0.
+                    Integer.TryParse(MakeNumber(Tie_Msg), Tie_Num)
                     If Tie_Num > 0 And Tie_Num < 101 Then
                         ' A later message from the same sender reuses that sender's slot, so the
                         ' last valid number sent wins.

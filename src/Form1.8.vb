@@ -303,6 +303,8 @@ still_open:
             avie = Mid(RichTextBox1.Text, k + 9, i - k - 9)
             ' Proceed if message is a registration
             m = InStr(i, RichTextBox1.Text, vbLf)
+            ' With no line feed after the last message, the message runs to the end.
+            If m < 1 Then m = RichTextBox1.TextLength + 1
             ' i + 2 skips ": ". Only an exact match of the message counts as a registration.
             Dim registration As String = Mid(RichTextBox1.Text, i + 2, m - i - 2)
             If registration = checkname Then

@@ -36,6 +36,8 @@ initialposition:
             p2 = p3
         End If
         p3 = InStr(p1 + 2, tmpTimes, vbNewLine)
+        ' The receipt may be the last line, with no line break after it.
+        If p3 = 0 Then p3 = Len(tmpTimes) + 1
         ' The match must lie on the receipt's own line, before its line break.
         If p2 >= p3 Or p2 <= 0 Then
             MsgBox("The last thing handed to you was not tokens")
@@ -376,6 +378,8 @@ initialpositionloop:
                 ' The name starts 9 characters on, after "ESP from ", and ends at the first ": ".
                 tmpavie = Mid(refbuffer, tmp2 + 9, tmp3 - tmp2 - 9)
                 tmp1 = InStr(tmp3, refbuffer, vbLf)
+                ' With no line break after the last reply, the reply runs to the end.
+                If tmp1 < 1 Then tmp1 = refbuffer.Length + 2
                 currindx = AvieIndex(tmpavie)
                 If currindx > -1 Then
                     ' The reply runs from after ": " up to the line feed, less the one character

@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Text.RegularExpressions
 
 Public Class BoxTests
@@ -39,7 +40,8 @@ Public Class BoxTests
             room.Form.Button_ListWhoCanAnswer.PerformClick()
             Assert.EndsWith("Host: Bob" & vbCrLf & "Host:  ++ End Of List ++ " & vbCrLf, room.Chat())
 
-            room.Say("ESP from Ann: 40", "ESP from Cy: 50")
+            room.Say("ESP from Ann: 40", "ESP from Bob: I am 12345678901 years old")
+            File.AppendAllText(room.ChatFile, "ESP from Cy: 50")
             room.Form.Button_GetNumbers.PerformClick()
             Assert.EndsWith("ESP to Ann: Your Pick of 40 Has been Accepted" & vbCrLf, room.Chat())
             Assert.Equal("Ann - 40", room.Form.RTB_TieBreaker.Text.Trim())
@@ -106,6 +108,9 @@ Public Class BoxTests
             room.Say("<system>: You've received a rose from Cy.")
             boxes = room.Answering("OK", Sub() room.Form.Button_GetTs.PerformClick())
             Assert.Contains("was not tokens", String.Join("|", boxes))
+            File.AppendAllText(room.ChatFile, "<system>: You've received 7 tokens from Dee.")
+            Assert.Empty(room.Answering("OK", Sub() room.Form.Button_GetTs.PerformClick()))
+            Assert.Equal("Dee", room.Form.TB_Donator.Text)
         End Using
     End Sub
 End Class

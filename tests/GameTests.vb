@@ -96,6 +96,12 @@ Public Class GameTests
             room.StartWith("Ann", "Bob", "Cy", "Dee", "Eve")
             room.Deal()
             GiveHand(room)
+            ' A poll can find the last reply with no line break after it yet.
+            room.Form.Button_StartTimer.PerformClick()
+            IO.File.AppendAllText(room.ChatFile, "ESP from Ann: Blitz21:Round1:1259DEF")
+            Form1.TimerTime2 = 9
+            Room.WaitFor(Function() room.Form.ListView1.Items(0).SubItems(6).Text = "1259DEF")
+            room.Say("")
             room.PlayRound("ESP from Ann: Blitz21:Round1:1259DEF",
                            "ESP from Bob: Blitz21:Round1:112",
                            "ESP from Cy: Blitz21:Round2:12",

@@ -17,6 +17,20 @@ Public Class StartTests
             Assert.Equal(1, Form1.RoundNumber)
             Assert.Contains("Host:  * Starting Round 1 * " & vbCrLf & "Host:  * Blitz-21: Please Register Your Card Now * ", room.Chat())
         End Using
+        ' The banner can be the log's last line, with no line break after it.
+        Using room As New Room()
+            Dim cutter As New Threading.Thread(Sub()
+                                                   Do Until File.ReadAllText(room.ChatFile).Contains("To download")
+                                                       Threading.Thread.Sleep(10)
+                                                   Loop
+                                                   Dim text As String = File.ReadAllText(room.ChatFile)
+                                                   File.WriteAllText(room.ChatFile, text.Substring(0, text.IndexOf(" * " & vbCrLf) + 3))
+                                               End Sub)
+            cutter.Start()
+            room.Form.Button_Start.PerformClick()
+            cutter.Join()
+            Assert.Equal("Host", Form1.hostname)
+        End Using
     End Sub
 End Class
 
@@ -33,6 +47,9 @@ Public Class RegsAndMacroTests
             Assert.Contains("ESP to Ann: Registration Accepted", room.Chat())
             Assert.Contains("ESP to Cy: Registration Accepted", room.Chat())
             Assert.DoesNotContain("ESP to Early:", room.Chat())
+            File.AppendAllText(room.ChatFile, "ESP from Eve: Blitz21:RegisterMe")
+            room.Form.Button_GetRegs.PerformClick()
+            Assert.Equal("Eve", room.Form.ListView1.Items(2).Text)
         End Using
     End Sub
 
