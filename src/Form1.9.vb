@@ -67,8 +67,8 @@ initialposition:
         ' Setting Value outside Minimum and Maximum throws, so the range is widened first to plus
         ' and minus the square; 500 gives -250000 to 250000.
         If tmpdonation > NUD_TokenAmount.Maximum Or tmpdonation < NUD_TokenAmount.Minimum Then
-            NUD_TokenAmount.Maximum = tmpdonation * tmpdonation
-            NUD_TokenAmount.Minimum = -tmpdonation * tmpdonation
+            NUD_TokenAmount.Maximum = CDec(tmpdonation) * tmpdonation
+            NUD_TokenAmount.Minimum = -CDec(tmpdonation) * tmpdonation
         End If
         NUD_TokenAmount.Value = tmpdonation
 
