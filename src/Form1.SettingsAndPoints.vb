@@ -6,7 +6,7 @@ Partial Public Class Form1
     '=======================LOADER===============================================================================
     Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
-        SysHdr32Handle = GetWindow(ListView1.Handle, 5)
+        SysHdr32Handle = GetWindow(ListView1.Handle, GW_CHILD)
         ListViewHeader1 = New ListViewHeader(SysHdr32Handle)
         Button_Start.BringToFront() 'bring to front
         Group_regular.BringToFront()
