@@ -8,7 +8,6 @@ Partial Public Class Form1
         Dim p1 As Integer
         Dim p2 As Integer
         Dim p3 As Integer
-        Dim p4 As Integer
         Dim tmpdonation As Integer
         Dim buffer As String = New String(Chr(0), 32678)
         tmpTimes = ""
@@ -24,7 +23,6 @@ initialpositionloop:
         ' very start is not counted and p1 stays 0.
         p2 = InStr(p2 + 1, tmpTimes, vbNewLine & "<system>: You've received")
         If p2 > 0 Then p1 = p2 : GoTo initialpositionloop
-initialposition:
         If p1 <= 1 Then
             MsgBox("You have not been handed anything")
             GoTo endding
@@ -251,7 +249,6 @@ endding:
         Dim atmp As Integer
         Dim punct As Integer
         Dim randnum As Integer
-        Dim tmpTime1 As String
         Dim tmpMsg As String, retmsg As String
 
         If ListView1.SelectedIndices.Count <= 0 Then
@@ -306,12 +303,10 @@ endding:
         Else
             tmpammo = 0
         End If
-        Dim tmpSI As ListViewItem.ListViewSubItem = ListView1.Items(tmp).SubItems(0)
-        reciever = tmpSI.Text
+        reciever = ListView1.Items(tmp).SubItems(0).Text
         ' Same message layout SendDeals uses, so change both together.
-        retstring = "Blitz21Deal" & RoundNumber.ToString & "|" & tmpammo.ToString & "|" & retmsg.ToString
+        retstring = "Blitz21Deal" & RoundNumber.ToString & "|" & tmpammo.ToString & "|" & retmsg
         DapiESP(reciever, retstring, 5000)
-        tmpSI.Text = reciever
 en:
     End Sub
 
@@ -339,7 +334,6 @@ en:
         Dim tmp1 As Integer
         Dim tmp2 As Integer
         Dim tmp3 As Integer
-        Dim tmp4 As Integer
         Dim buffer As String = New String(Chr(0), 32678)
 
         If DapiIsVZThere() = False Then
@@ -358,7 +352,6 @@ en:
         End If
         tmp2 = 1
         tmp1 = 1
-initialpositionloop:
         Do While tmp2 > 0
             ' Must match the announcement in Button_StartTimer_Click word for word. Only the last
             ' match counts, and if none is found the scan starts at the top of the log.
@@ -469,7 +462,7 @@ endof:
             ' 52 two-letter cards make the 104-character hand that SendDeals and MI_ReSendSpin
             ' encode.
             For x4 = 0 To 51
-                tempstring = CStr(tempstring + mycards.GetValue(x4))
+                tempstring = tempstring + mycards.GetValue(x4)
             Next
 
             ListView1.Items(x1).SubItems(3).Text = tempstring
@@ -487,12 +480,10 @@ endof:
         Dim reciever As String
         Dim x1 As Integer
         Dim x2 As Integer
-        Dim tmplist As ListViewItem.ListViewSubItem
         Dim randnum As Integer
         Dim atmp As Integer
         Dim punct As Integer
         Dim tmpammo As Integer
-        Dim tmpTime1 As String
         Dim tmpMsg As String, retmsg As String
         Dim interval As TimeSpan
 
@@ -551,12 +542,10 @@ endof:
                 tmpammo = 0
             End If
             x = Now()
-            tmplist = ListView1.Items(x2).SubItems(0)
-            reciever = tmplist.Text
+            reciever = ListView1.Items(x2).SubItems(0).Text
             ' Layout is "Blitz21Deal", round, "|", amount, "|", encoded hand, the same as
             ' MI_ReSendSpin.
-            DapiESP(reciever, "Blitz21" & "Deal" & RoundNumber.ToString & "|" & tmpammo.ToString & "|" & retmsg.ToString, 5000)
-            tmplist.Text = reciever
+            DapiESP(reciever, "Blitz21Deal" & RoundNumber.ToString & "|" & tmpammo.ToString & "|" & retmsg, 5000)
             aw = Now()
             interval = aw.Subtract(x)
             ' Sends are spaced at least ESP_interval milliseconds apart, timed from just before
@@ -569,11 +558,8 @@ endof:
     End Function
 
     Private Function NextRound()
-        Dim tmp As Integer
         Dim x1 As Integer
-        Dim RoundCountdown As Decimal
         Dim interval2 As TimeSpan
-        Dim WhichCards As String
         Button_ListPlayers.Enabled = True
         Button_AskForRegs.Enabled = True
         Button_DealCards.Enabled = True

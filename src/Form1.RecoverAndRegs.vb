@@ -366,8 +366,8 @@ still_open:
     If ListView1.SelectedIndices.Count > 0 Then
       list = ListView1.SelectedIndices(0)
       avie = ListView1.Items(list).SubItems(0).Text
-      If MsgBox("Are you sure you want to Delete " & avie.ToString & " ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-        DapiSpeak(avie.ToString & " has been removed from the list", 5000)
+      If MsgBox("Are you sure you want to Delete " & avie & " ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+        DapiSpeak(avie & " has been removed from the list", 5000)
         ListView1.Items.RemoveAt(list)
         ' Points are kept only if the player had a points entry.
         list = Array.IndexOf(myarrday, avie)

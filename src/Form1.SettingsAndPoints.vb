@@ -13,7 +13,6 @@ Partial Public Class Form1
         Me.Text = NormHosterName & version_no
         '============Dapi Section Start
 
-        Dim x As Integer
         DapiStart("Blitz21Host")
 
         SetControlArray()
@@ -423,7 +422,6 @@ Partial Public Class Form1
     End Function
     Private Function Manual_add_round()
         If tb_pointsmanual.Text <> "" Then
-            Dim rtn As String
             Dim mymanual As Integer
             Dim mynum As Integer
             Dim newtotal As Integer
@@ -436,11 +434,8 @@ Partial Public Class Form1
                 newtotal = NUD_manualadd.Value
                 mynum = myarround2.GetValue(mymanual)
                 newtotal = newtotal + mynum
-                rtn = CStr(newtotal)
-                Dim temp2 As String
-                temp2 = CStr(mynum)
                 ' The old and new totals are announced before the new value is stored.
-                DapiSpeak("This Rounds Points for " & tb_pointsmanual.Text & " have been Manually Changed from " & temp2 & " to " & rtn, 5000)
+                DapiSpeak("This Rounds Points for " & tb_pointsmanual.Text & " have been Manually Changed from " & mynum & " to " & newtotal, 5000)
                 myarround2.SetValue(newtotal, mymanual)
             Else
                 ' Only a Nothing slot counts as free, not an empty string. If there is no such
@@ -449,8 +444,7 @@ Partial Public Class Form1
                 myarround.SetValue(tb_pointsmanual.Text, mymanual)
                 newtotal = NUD_manualadd.Value
                 myarround2.SetValue(newtotal, mymanual)
-                rtn = CStr(newtotal)
-                DapiSpeak(tb_pointsmanual.Text & " Has been Manually added to this round with " & rtn & " Points", 5000)
+                DapiSpeak(tb_pointsmanual.Text & " Has been Manually added to this round with " & newtotal & " Points", 5000)
             End If
             ReSort_Points()
         Else
@@ -459,7 +453,6 @@ Partial Public Class Form1
     End Function
     Private Function Manual_add_score_day()
         If tb_pointsmanual.Text <> "" Then
-            Dim rtn As String
             Dim mymanual As Integer
             Dim mynum As Integer
             Dim newtotal As Integer
@@ -469,18 +462,14 @@ Partial Public Class Form1
                 newtotal = NUD_manualadd.Value
                 mynum = myarrday2.GetValue(mymanual)
                 newtotal = newtotal + mynum
-                rtn = CStr(newtotal)
-                Dim tempstring2 As String
-                tempstring2 = CStr(mynum)
-                DapiSpeak("Todays Points for " & tb_pointsmanual.Text & " have been Manually Changed from " & tempstring2 & " to " & rtn, 5000)
+                DapiSpeak("Todays Points for " & tb_pointsmanual.Text & " have been Manually Changed from " & mynum & " to " & newtotal, 5000)
                 myarrday2.SetValue(newtotal, mymanual)
             Else
                 mymanual = Array.IndexOf(myarrday, Nothing)
                 myarrday.SetValue(tb_pointsmanual.Text, mymanual)
                 newtotal = NUD_manualadd.Value
                 myarrday2.SetValue(newtotal, mymanual)
-                rtn = CStr(newtotal)
-                DapiSpeak(tb_pointsmanual.Text & " Has been Manually added to Today with " & rtn & " Points", 5000)
+                DapiSpeak(tb_pointsmanual.Text & " Has been Manually added to Today with " & newtotal & " Points", 5000)
             End If
             ReSort_Points()
         Else

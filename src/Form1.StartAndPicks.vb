@@ -44,7 +44,6 @@ Partial Public Class Form1
         Dim TheTimeSpan As TimeSpan
         Dim tex As String
         Dim RndS As String
-        Dim SubRib As ListViewItem.ListViewSubItem
         Dim r2 As Random
         Static tim, timF As Date
 
@@ -117,10 +116,9 @@ Partial Public Class Form1
                 redraw = Array.IndexOf(AlreadyWon, Nothing)
                 AlreadyWon.SetValue(ListView1.Items(c).SubItems(0).Text, redraw)
 
-                SubRib = ListView1.Items.Item(c).SubItems(0)
-                DapiESP(SubRib.Text, "You've won a Prize", 5000)
+                DapiESP(ListView1.Items(c).SubItems(0).Text, "You've won a Prize", 5000)
 
-                RndS = "The Winner Is - " + ListView1.Items(c).SubItems(0).Text.ToString
+                RndS = "The Winner Is - " + ListView1.Items(c).SubItems(0).Text
                 DapiSpeak(RndS, 5000)
 
             End If
@@ -174,12 +172,9 @@ Partial Public Class Form1
             TheTimeSpan = timF.Subtract(tim)
         End While
         Dim A, c, d, e As Integer
-        Dim va As Object
-        Dim sotext2 As String
-        Dim sotext As Decimal
+        Dim buffer As String
 
-        sotext2 = "To download the Card or Hoster, please goto http://www.vzfenbedex.example"
-        DapiSpeak(sotext2, 5000)
+        DapiSpeak("To download the Card or Hoster, please goto http://www.vzfenbedex.example", 5000)
         timF = Now
         TheTimeSpan = timF.Subtract(tim)
         While TheTimeSpan.TotalSeconds < 1
@@ -196,8 +191,8 @@ Partial Public Class Form1
         While hostname = "Unknown" And x = 0 And TheTimeSpan.TotalSeconds < 10
 
             RichTextBox1.Clear()
-            va = New [String](Chr(0), 32678)
-            RichTextBox1.Text = Replace(DapiGetText(va, Len(va), 5000), vbCrLf, vbLf)
+            buffer = New String(Chr(0), 32678)
+            RichTextBox1.Text = Replace(DapiGetText(buffer, Len(buffer), 5000), vbCrLf, vbLf)
 
             ' Under 5 characters is treated as no log yet, so the log is read again.
             While RichTextBox1.TextLength < 5 And x = 0
@@ -206,7 +201,7 @@ Partial Public Class Form1
                     MsgBox("VZones is not running")
                     x = 1
                 Else
-                    RichTextBox1.Text = Replace(DapiGetText(va, Len(va), 5000), vbCrLf, vbLf)
+                    RichTextBox1.Text = Replace(DapiGetText(buffer, Len(buffer), 5000), vbCrLf, vbLf)
                 End If
                 timF = Now
                 TheTimeSpan = timF.Subtract(tim)
@@ -306,8 +301,7 @@ Partial Public Class Form1
                 ' The closing round is announced only when it is now or later; a past round is not
                 ' mentioned.
                 If NUD_CloseAtRound.Value > RoundNumber Then
-                    sotext = NUD_CloseAtRound.Value
-                    serg = " * Regs will close at round " & sotext.ToString + " * "
+                    serg = " * Regs will close at round " & NUD_CloseAtRound.Value.ToString + " * "
                     DapiSpeak(serg, 5000)
                 ElseIf NUD_CloseAtRound.Value = RoundNumber Then
                     serg = " * Regs will close this round * "
@@ -460,15 +454,13 @@ Partial Public Class Form1
 
     Private Sub NumericUpDown2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown2.ValueChanged
         Dim NUD_number As Integer
-        Dim gob As String
 
 
         NUD_number = Convert.ToInt32(NumericUpDown2.Value)
-        gob = NUD_number
 
         ' Shows the stored text of the chosen slot so that it can be edited and saved back.
         RichTextBox2.Text = MacroArray.GetValue(NUD_number)
-        GroupBox_Macro.Text = "Macro " + gob
+        GroupBox_Macro.Text = "Macro " & NUD_number
 
     End Sub
 
@@ -567,14 +559,14 @@ Partial Public Class Form1
         Dim Tie_Minst, Tie_Minfin, Tie_Colon, Tie_Num, Tie_Who2 As Integer
         Dim Tie_Who1 As String
         Dim Tie_Msg As Object
-        Dim setme As Object
+        Dim buffer As String
         Static tim, timF As Date
 
         GB_TieBreaker.Enabled = False
         Array.Clear(GetText, 0, GetText.Length)
         Array.Clear(GetTextPick, 0, GetTextPick.Length)
-        setme = New [String](Chr(0), 32678)
-        RichTextBox1.Text = Replace(DapiGetText(setme, Len(setme), 1500), vbCrLf, vbLf)
+        buffer = New String(Chr(0), 32678)
+        RichTextBox1.Text = Replace(DapiGetText(buffer, Len(buffer), 1500), vbCrLf, vbLf)
 
         If RichTextBox1.TextLength < 5 Then
             MsgBox("DapiTimeOut... Please Try again")
