@@ -295,11 +295,11 @@ Partial Public Class Form1
     Private Function ReturnAvieName(ByVal aviename As String)
         'Takes aviename and finds the starting point (after " - "
         'and returns just name, used because of the XX - *1*..etc
-        Dim Start
-        Start = InStr(aviename, " - ")
-        ' For example, "12 - Bob" gives Start = 3, and Mid from 6 returns "Bob". When " - " is
+        Dim Dash As Integer
+        Dash = InStr(aviename, " - ")
+        ' For example, "12 - Bob" gives Dash = 3, and Mid from 6 returns "Bob". When " - " is
         ' absent, InStr returns 0 and the text from its third character on is returned.
-        Return Mid(aviename, Start + 3)
+        Return Mid(aviename, Dash + 3)
     End Function
 
     Private Sub MI_AutoFill_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_AutoFill.Click
