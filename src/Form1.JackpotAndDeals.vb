@@ -202,12 +202,12 @@ endding:
                         ' Counts down from CountDown to 1, each number at least one second after
                         ' the previous one started.
                         For tmp = 0 To CInt(NUD_CountDown.Value - 1)
-                            w = Now()
+                            LineSentAt = Now()
                             RoundCountdown = NUD_CountDown.Value - tmp
                             DapiSpeak(" * " & RoundCountdown.ToString & " * ", 5000)
-                            av = Now()
-                            Do Until av.Subtract(w).TotalMilliseconds >= 1000
-                                av = Now()
+                            TimeNow = Now()
+                            Do Until TimeNow.Subtract(LineSentAt).TotalMilliseconds >= 1000
+                                TimeNow = Now()
                             Loop
                         Next
                     End If
@@ -541,18 +541,18 @@ endof:
             Else
                 tmpammo = 0
             End If
-            x = Now()
+            LineSentAt = Now()
             reciever = ListView1.Items(x2).SubItems(0).Text
             ' Layout is "Blitz21Deal", round, "|", amount, "|", encoded hand, the same as
             ' MI_ReSendSpin.
             DapiESP(reciever, "Blitz21Deal" & RoundNumber.ToString & "|" & tmpammo.ToString & "|" & retmsg, 5000)
-            aw = Now()
-            interval = aw.Subtract(x)
+            TimeNow = Now()
+            interval = TimeNow.Subtract(LineSentAt)
             ' Sends are spaced at least ESP_interval milliseconds apart, timed from just before
             ' each send, so a slow send uses up part of the gap.
             Do Until interval.TotalMilliseconds >= ESP_interval
-                aw = Now()
-                interval = aw.Subtract(x)
+                TimeNow = Now()
+                interval = TimeNow.Subtract(LineSentAt)
             Loop
         Next
     End Function
@@ -573,34 +573,34 @@ endof:
             ListView1.Items(x1).SubItems(1).Text = "0"
             ListView1.Items(x1).SubItems(2).Text = "0"
         Next
-        y = Now()
+        LineSentAt = Now()
         DapiSpeak(" * Starting Round " & RoundNumber.ToString & " * ", 5000)
-        ax = Now()
-        interval2 = ax.Subtract(y)
+        TimeNow = Now()
+        interval2 = TimeNow.Subtract(LineSentAt)
         Do Until interval2.TotalMilliseconds >= interval
-            ax = Now()
-            interval2 = ax.Subtract(y)
+            TimeNow = Now()
+            interval2 = TimeNow.Subtract(LineSentAt)
         Loop
         ' Same rule as in Button_DealCards: registrations stay open while CloseAtRound is 0 or not
         ' below the new round.
         If (NUD_CloseAtRound.Value >= RoundNumber) Or (NUD_CloseAtRound.Value = 0) Then
-            ax = Now()
-            interval2 = ax.Subtract(y)
+            TimeNow = Now()
+            interval2 = TimeNow.Subtract(LineSentAt)
             Do Until interval2.TotalMilliseconds >= interval
-                ax = Now()
-                interval2 = ax.Subtract(y)
+                TimeNow = Now()
+                interval2 = TimeNow.Subtract(LineSentAt)
             Loop
-            y = Now()
+            LineSentAt = Now()
             If CB_AntiBlitz.Checked Then
                 DapiSpeak(" * Anti-Blitz: Please Register Your Card Now * ", 5000)
             Else
                 DapiSpeak(" * Blitz-21: Please Register Your Card Now * ", 5000)
             End If
-            ax = Now()
-            interval2 = ax.Subtract(y)
+            TimeNow = Now()
+            interval2 = TimeNow.Subtract(LineSentAt)
             Do Until interval2.TotalMilliseconds >= interval
-                ax = Now()
-                interval2 = ax.Subtract(y)
+                TimeNow = Now()
+                interval2 = TimeNow.Subtract(LineSentAt)
             Loop
             Button_GetRegs.Enabled = True
         Else

@@ -196,25 +196,25 @@ regsopen:  GoTo still_open
     Me.Enabled = True
     Exit Sub
 still_open:
-    q = Now
+    LineSentAt = Now
     If Me.CB_AntiBlitz.Checked = True Then
       DapiSpeak(" * Anti-Blitz: Please Register Your Card Now * ", 5000)
     Else
       DapiSpeak(" * Blitz-21: Please Register Your Card Now * ", 5000)
     End If
-    ao = Now
+    TimeNow = Now
     ' This busy-waits interval ms between chat messages. It blocks the UI thread.
-    Do Until ao.Subtract(q).TotalMilliseconds >= interval
-      ao = Now
+    Do Until TimeNow.Subtract(LineSentAt).TotalMilliseconds >= interval
+      TimeNow = Now
     Loop
 
     If NUD_CloseAtRound.Value >= RoundNumber Or NUD_CloseAtRound.Value = 0 Then
       If PartwayThroughRound = False Then
-        q = Now
+        LineSentAt = Now
         DapiSpeak(" * We are currently at round " + RoundNumber.ToString + " * ", 5000)
-        ao = Now
-        Do Until ao.Subtract(q).TotalMilliseconds >= interval
-          ao = Now
+        TimeNow = Now
+        Do Until TimeNow.Subtract(LineSentAt).TotalMilliseconds >= interval
+          TimeNow = Now
         Loop
         If NUD_CloseAtRound.Value > RoundNumber Then
           DapiSpeak(" * Regs will close at round " & NUD_CloseAtRound.Value.ToString & " * ", 5000)
@@ -330,12 +330,12 @@ still_open:
                   myarrday2.SetValue(entry, i)
                   ReSort_Points()
                 End If
-                r = Now
+                LineSentAt = Now
                 DapiESP(avie, "Registration Accepted", 5000)
 
-                ap = Now
-                Do Until ap.Subtract(r).TotalMilliseconds >= interval
-                  ap = Now
+                TimeNow = Now
+                Do Until TimeNow.Subtract(LineSentAt).TotalMilliseconds >= interval
+                  TimeNow = Now
                 Loop
               End If
             End If
@@ -400,7 +400,7 @@ still_open:
   Private Sub Button_ListPlayers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_ListPlayers.Click
     Dim i As Integer
     Me.Enabled = False
-    s = Now
+    LineSentAt = Now
     If ListView1.Items.Count = 0 Then
       DapiSpeak("There are No Players Yet", 5000)
     ElseIf ListView1.Items.Count = 1 Then
@@ -408,18 +408,18 @@ still_open:
     Else
       DapiSpeak("There are " + ListView1.Items.Count.ToString + " Players on the list :-", 5000)
     End If
-    aq = Now
-    Do Until aq.Subtract(s).TotalMilliseconds >= interval
-      aq = Now
+    TimeNow = Now
+    Do Until TimeNow.Subtract(LineSentAt).TotalMilliseconds >= interval
+      TimeNow = Now
     Loop
     For i = 0 To ListView1.Items.Count - 1
-      s = Now
+      LineSentAt = Now
       With ListView1.Items(i).SubItems(0)
         DapiSpeak(.Text, 5000)
       End With
-      aq = Now
-      Do Until aq.Subtract(s).TotalMilliseconds >= interval
-        aq = Now
+      TimeNow = Now
+      Do Until TimeNow.Subtract(LineSentAt).TotalMilliseconds >= interval
+        TimeNow = Now
       Loop
     Next
     If ListView1.Items.Count > 1 Then
@@ -453,7 +453,7 @@ still_open:
     Dim counter As Integer = 0
     Dim counter2 As Integer = 0
     Dim arrayindex As Integer
-    t = Now
+    LineSentAt = Now
     ' Index 1 holds the day's totals and index 2 the month's. Basic view, or a disabled pointsday
     ' button, picks the day list.
     If MI_ViewBasic.Checked = True Or Button_pointsday.Enabled = False Then
@@ -465,19 +465,19 @@ still_open:
       arrayindex = 2
       DapiSpeak("The Top " + NUD_ListTopPlayers.Value.ToString + " Players for this month are", 5000)
     End If
-    ar = Now
-    Do Until ar.Subtract(t).TotalMilliseconds >= interval
-      ar = Now
+    TimeNow = Now
+    Do Until TimeNow.Subtract(LineSentAt).TotalMilliseconds >= interval
+      TimeNow = Now
     Loop
     ' Empty (Nothing) entries are skipped and do not count toward the limit.
     Do Until counter >= NUD_ListTopPlayers.Value Or counter2 >= TBArray(arrayindex).Length
       If TBArray(arrayindex).GetValue(counter2) = Nothing Then
       Else
-        t = Now
+        LineSentAt = Now
         DapiSpeak(TBArray(arrayindex).GetValue(counter2).ToString & " - " & TBArray2(arrayindex).GetValue(counter2).ToString, 5000)
-        ar = Now
-        Do Until ar.Subtract(t).TotalMilliseconds >= interval
-          ar = Now
+        TimeNow = Now
+        Do Until TimeNow.Subtract(LineSentAt).TotalMilliseconds >= interval
+          TimeNow = Now
         Loop
         counter = counter + 1
       End If
@@ -516,11 +516,11 @@ still_open:
       DapiSpeak(" * The following have won a DP this hour * ", 5000)
       For counter = 0 To AlreadyWon.Length - 1
         If AlreadyWon.GetValue(counter) <> Nothing Then
-          u = Now
+          LineSentAt = Now
           DapiSpeak(AlreadyWon.GetValue(counter).ToString, 5000)
-          at = Now
-          Do Until at.Subtract(u).TotalMilliseconds >= interval
-            at = Now
+          TimeNow = Now
+          Do Until TimeNow.Subtract(LineSentAt).TotalMilliseconds >= interval
+            TimeNow = Now
           Loop
         End If
       Next

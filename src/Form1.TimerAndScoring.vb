@@ -324,18 +324,18 @@ Partial Public Class Form1
 
     End Function
     Private Function List21BustsRound()
-        z = Now
+        LineSentAt = Now
         Dim t, I As Integer
         Dim TimeElapsed As TimeSpan
         Dim TheText As String
         DapiSpeak(" The '21s / Busts' for this round were ", 5000)
-        ay = Now
-        TimeElapsed = ay.Subtract(z)
+        TimeNow = Now
+        TimeElapsed = TimeNow.Subtract(LineSentAt)
         ' This busy-waits on the UI thread for interval milliseconds, measured from before the
         ' speech call, to space out the spoken lines.
         While TimeElapsed.TotalMilliseconds < interval
-            ay = Now
-            TimeElapsed = ay.Subtract(z)
+            TimeNow = Now
+            TimeElapsed = TimeNow.Subtract(LineSentAt)
         End While
         For I = 0 To ListView1.Items.Count - 1
             TheText = "  " + ListView1.Items(I).SubItems(0).Text + " - "
@@ -352,13 +352,13 @@ Partial Public Class Form1
             Else
                 TheText = TheText + t.ToString + " 'Busts'  "
             End If
-            z = Now
+            LineSentAt = Now
             DapiSpeak(TheText, 5000)
-            ay = Now
-            TimeElapsed = ay.Subtract(z)
+            TimeNow = Now
+            TimeElapsed = TimeNow.Subtract(LineSentAt)
             While TimeElapsed.TotalMilliseconds < interval
-                ay = Now
-                TimeElapsed = ay.Subtract(z)
+                TimeNow = Now
+                TimeElapsed = TimeNow.Subtract(LineSentAt)
             End While
         Next
         DapiSpeak(" End Of List ", 5000)
@@ -375,14 +375,14 @@ Partial Public Class Form1
         Dim i, t As Integer
         Dim TimeElapsed As TimeSpan
         Dim TheText As String
-        aa = Now
+        LineSentAt = Now
         DapiSpeak(" All the '21s / Busts' for this game are ", 5000)
-        az = Now
+        TimeNow = Now
 
-        TimeElapsed = az.Subtract(aa)
+        TimeElapsed = TimeNow.Subtract(LineSentAt)
         While TimeElapsed.TotalMilliseconds < interval
-            az = Now
-            TimeElapsed = az.Subtract(aa)
+            TimeNow = Now
+            TimeElapsed = TimeNow.Subtract(LineSentAt)
         End While
 
         For i = 0 To ListView1.Items.Count - 1
@@ -399,19 +399,19 @@ Partial Public Class Form1
             Else
                 TheText = TheText + t.ToString + " 'Busts'  "
             End If
-            aa = Now
+            LineSentAt = Now
             DapiSpeak(TheText, 5000)
-            az = Now
-            TimeElapsed = az.Subtract(aa)
+            TimeNow = Now
+            TimeElapsed = TimeNow.Subtract(LineSentAt)
             While TimeElapsed.TotalMilliseconds < interval
-                az = Now
-                TimeElapsed = az.Subtract(aa)
+                TimeNow = Now
+                TimeElapsed = TimeNow.Subtract(LineSentAt)
             End While
         Next
         DapiSpeak(" End Of List ", 5000)
         Me.Enabled = True
     End Sub
-    Dim z, s, aa, ay, az, q, r, t, u, w, x, y, ao, ap, aq, ar, at, av, aw, ax As DateTime
+    Dim LineSentAt, TimeNow As DateTime
 
     Private Sub CB_AntiBlitz_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_AntiBlitz.CheckedChanged
         If CB_AntiBlitz.Checked Then
