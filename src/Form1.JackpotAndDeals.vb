@@ -244,10 +244,10 @@ endding:
         Dim tmp As Integer
         Dim x1 As Integer
         Dim retstring As String
-        Dim reciever As String
-        Dim tmpammo As Integer
+        Dim receiver As String
+        Dim daypoints As Integer
         Dim atmp As Integer
-        Dim punct As Integer
+        Dim dayslot As Integer
         Dim randnum As Integer
         Dim tmpMsg As String, retmsg As String
 
@@ -297,16 +297,16 @@ endding:
         retmsg = Replace(retmsg, "¸", ")")
         retmsg = Replace(retmsg, "¹", "*")
         retmsg = Replace(retmsg, "|", "-")
-        punct = Array.IndexOf(myarrday, ListView1.Items(tmp).SubItems(0).Text)
-        If punct > -1 Then
-            tmpammo = myarrday2.GetValue(punct)
+        dayslot = Array.IndexOf(myarrday, ListView1.Items(tmp).SubItems(0).Text)
+        If dayslot > -1 Then
+            daypoints = myarrday2.GetValue(dayslot)
         Else
-            tmpammo = 0
+            daypoints = 0
         End If
-        reciever = ListView1.Items(tmp).SubItems(0).Text
+        receiver = ListView1.Items(tmp).SubItems(0).Text
         ' Same message layout SendDeals uses, so change both together.
-        retstring = "Blitz21Deal" & RoundNumber.ToString & "|" & tmpammo.ToString & "|" & retmsg
-        DapiESP(reciever, retstring, 5000)
+        retstring = "Blitz21Deal" & RoundNumber.ToString & "|" & daypoints.ToString & "|" & retmsg
+        DapiESP(receiver, retstring, 5000)
 en:
     End Sub
 
@@ -400,7 +400,7 @@ endof:
 
     Private Function MakeValidDeal(ByVal PlayerWord As String) As String
         Dim x1 As Integer
-        Dim tmppsss As Integer
+        Dim charcode As Integer
         Dim tmppc As String
         tmppc = "Blitz21:Round" & RoundNumber.ToString & ":"
         ' The prefix carries the current round, so replies for another round give "". The trailing
@@ -409,11 +409,11 @@ endof:
             PlayerWord = Mid(PlayerWord, tmppc.Length + 1)
             tmppc = ""
             For x1 = 1 To PlayerWord.Length
-                tmppsss = Asc(Mid(PlayerWord, x1, 1))
+                charcode = Asc(Mid(PlayerWord, x1, 1))
                 ' Keeps only 0-9 and A-G; with round 3, "Blitz21:Round3:1a B2" gives "1B2". A
                 ' reply left with no such characters also gives "" and is ignored.
-                If (47 < tmppsss And tmppsss < 58) OrElse (64 < tmppsss And tmppsss < 72) Then
-                    tmppc = tmppc & Chr(tmppsss)
+                If (47 < charcode And charcode < 58) OrElse (64 < charcode And charcode < 72) Then
+                    tmppc = tmppc & Chr(charcode)
                 End If
             Next
             Return tmppc
@@ -477,15 +477,15 @@ endof:
     End Function
 
     Private Function SendDeals()
-        Dim reciever As String
+        Dim receiver As String
         Dim x1 As Integer
         Dim x2 As Integer
         Dim randnum As Integer
         Dim atmp As Integer
-        Dim punct As Integer
-        Dim tmpammo As Integer
+        Dim dayslot As Integer
+        Dim daypoints As Integer
         Dim tmpMsg As String, retmsg As String
-        Dim interval As TimeSpan
+        Dim TimeElapsed As TimeSpan
 
         For x2 = 0 To ListView1.Items.Count - 1
             tmpMsg = ListView1.Items(x2).SubItems(3).Text
@@ -533,33 +533,33 @@ endof:
             ' "|" separates the fields of the deal message, so it cannot stay inside the encoded
             ' text. This replacement set must match MI_ReSendSpin.
             retmsg = Replace(retmsg, "|", "-")
-            punct = Array.IndexOf(myarrday, ListView1.Items(x2).SubItems(0).Text)
-            If punct > -1 Then
+            dayslot = Array.IndexOf(myarrday, ListView1.Items(x2).SubItems(0).Text)
+            If dayslot > -1 Then
                 ' The amount comes from myarrday2 at the index where myarrday holds the avatar
                 ' name; it is 0 when the name is not listed.
-                tmpammo = myarrday2.GetValue(punct)
+                daypoints = myarrday2.GetValue(dayslot)
             Else
-                tmpammo = 0
+                daypoints = 0
             End If
             LineSentAt = Now()
-            reciever = ListView1.Items(x2).SubItems(0).Text
+            receiver = ListView1.Items(x2).SubItems(0).Text
             ' Layout is "Blitz21Deal", round, "|", amount, "|", encoded hand, the same as
             ' MI_ReSendSpin.
-            DapiESP(reciever, "Blitz21Deal" & RoundNumber.ToString & "|" & tmpammo.ToString & "|" & retmsg, 5000)
+            DapiESP(receiver, "Blitz21Deal" & RoundNumber.ToString & "|" & daypoints.ToString & "|" & retmsg, 5000)
             TimeNow = Now()
-            interval = TimeNow.Subtract(LineSentAt)
+            TimeElapsed = TimeNow.Subtract(LineSentAt)
             ' Sends are spaced at least ESP_interval milliseconds apart, timed from just before
             ' each send, so a slow send uses up part of the gap.
-            Do Until interval.TotalMilliseconds >= ESP_interval
+            Do Until TimeElapsed.TotalMilliseconds >= ESP_interval
                 TimeNow = Now()
-                interval = TimeNow.Subtract(LineSentAt)
+                TimeElapsed = TimeNow.Subtract(LineSentAt)
             Loop
         Next
     End Function
 
     Private Function NextRound()
         Dim x1 As Integer
-        Dim interval2 As TimeSpan
+        Dim TimeElapsed As TimeSpan
         Button_ListPlayers.Enabled = True
         Button_AskForRegs.Enabled = True
         Button_DealCards.Enabled = True
@@ -576,19 +576,19 @@ endof:
         LineSentAt = Now()
         DapiSpeak(" * Starting Round " & RoundNumber.ToString & " * ", 5000)
         TimeNow = Now()
-        interval2 = TimeNow.Subtract(LineSentAt)
-        Do Until interval2.TotalMilliseconds >= interval
+        TimeElapsed = TimeNow.Subtract(LineSentAt)
+        Do Until TimeElapsed.TotalMilliseconds >= interval
             TimeNow = Now()
-            interval2 = TimeNow.Subtract(LineSentAt)
+            TimeElapsed = TimeNow.Subtract(LineSentAt)
         Loop
         ' Same rule as in Button_DealCards: registrations stay open while CloseAtRound is 0 or not
         ' below the new round.
         If (NUD_CloseAtRound.Value >= RoundNumber) Or (NUD_CloseAtRound.Value = 0) Then
             TimeNow = Now()
-            interval2 = TimeNow.Subtract(LineSentAt)
-            Do Until interval2.TotalMilliseconds >= interval
+            TimeElapsed = TimeNow.Subtract(LineSentAt)
+            Do Until TimeElapsed.TotalMilliseconds >= interval
                 TimeNow = Now()
-                interval2 = TimeNow.Subtract(LineSentAt)
+                TimeElapsed = TimeNow.Subtract(LineSentAt)
             Loop
             LineSentAt = Now()
             If CB_AntiBlitz.Checked Then
@@ -597,10 +597,10 @@ endof:
                 DapiSpeak(" * Blitz-21: Please Register Your Card Now * ", 5000)
             End If
             TimeNow = Now()
-            interval2 = TimeNow.Subtract(LineSentAt)
-            Do Until interval2.TotalMilliseconds >= interval
+            TimeElapsed = TimeNow.Subtract(LineSentAt)
+            Do Until TimeElapsed.TotalMilliseconds >= interval
                 TimeNow = Now()
-                interval2 = TimeNow.Subtract(LineSentAt)
+                TimeElapsed = TimeNow.Subtract(LineSentAt)
             Loop
             Button_GetRegs.Enabled = True
         Else

@@ -111,7 +111,7 @@ Partial Public Class Form1
             n = Array.IndexOf(DeletedAvi, Nothing)
             DeletedAvi.SetValue(Mid(RTB_FileTemp.Text, k + 1, j - k - 1), n)
             MsgBox("'" & Mid(RTB_FileTemp.Text, i, k - i) & "'")
-            j = MakeNumber2(Mid(RTB_FileTemp.Text, i, k - i))
+            j = MakeSignedNumber(Mid(RTB_FileTemp.Text, i, k - i))
             MsgBox(j)
             DeletedPoints.SetValue(j, n)
           End If

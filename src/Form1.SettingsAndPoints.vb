@@ -495,7 +495,7 @@ Partial Public Class Form1
         Next
         ReSort_Points()
     End Function
-    Private Function roundtoday2()
+    Private Function roundtoday()
         AddPointsTo(myarround, myarround2, myarrday, myarrday2)
     End Function
     Private Function say_roundpoints()

@@ -741,7 +741,7 @@ Partial Public Class Form1
 
     End Function
 
-    Private Function MakeNumber2(ByVal code As String)
+    Private Function MakeSignedNumber(ByVal code As String)
         Dim a As Integer = 1
         Dim b As Integer
         Dim r As String = ""

@@ -69,7 +69,7 @@ Partial Public Class Form1
                 DapiSpeak("** Times Up **", 5000)
                 GetFromPlayer()
                 AddUpScores()
-                roundtoday2()
+                roundtoday()
                 AddUpBlitz()
                 Button_DealCards.Text = "Next Round"
                 RunBackUp()
