@@ -118,69 +118,69 @@ Partial Public Class Form1
     Private Function AddUpScores()
         Array.Clear(myarround, 0, myarround.Length)
         Array.Clear(myarround2, 0, myarround2.Length)
-        Dim spin_no, cardspals, cardno, carddiff As Integer
-        Dim Card_String As String
-        Dim The_Total As String
-        Dim TestCardA(52) As Integer
+        Dim Count21s, CountBusts, cardno, Cell, Score, Slot As Integer
+        Dim Placements As String
+        Dim DealtCards As String
+        Dim CardValues(52) As Integer
         Dim I, j, k As Integer
         For I = 0 To ListView1.Items.Count - 1
             Array.Clear(CardGrid, 0, CardGrid.Length)
-            The_Total = ListView1.Items(I).SubItems(3).Text
-            Card_String = ListView1.Items(I).SubItems(6).Text
-            If Card_String = "" Then
+            DealtCards = ListView1.Items(I).SubItems(3).Text
+            Placements = ListView1.Items(I).SubItems(6).Text
+            If Placements = "" Then
             Else
-                spin_no = 0
-                cardspals = 0
+                Count21s = 0
+                CountBusts = 0
                 For j = 1 To 52
                     ' Card j is read from character 2j of column 3, as its code minus 64, capped
-                    ' at 10. The text must hold at least 104 characters. Index 0 of TestCardA is
+                    ' at 10. The text must hold at least 104 characters. Index 0 of CardValues is
                     ' unused.
-                    cardno = Asc(Mid(The_Total, j * 2, 1)) - 64
+                    cardno = Asc(Mid(DealtCards, j * 2, 1)) - 64
                     If cardno > 10 Then
                         cardno = 10
                     End If
-                    TestCardA.SetValue(cardno, j)
+                    CardValues.SetValue(cardno, j)
                 Next j
                 ' The nth placement character puts the nth card. The first invalid or occupied
                 ' cell ends this player's placements, by pushing the loop variable past the end.
-                For cardno = 1 To Card_String.Length
-                    carddiff = MakeHexNumber(Mid(Card_String, cardno, 1))
-                    If carddiff > 0 AndAlso carddiff < 17 AndAlso CardGrid.GetValue(carddiff) = 0 Then
-                        CardGrid.SetValue(TestCardA.GetValue(cardno), carddiff)
+                For cardno = 1 To Placements.Length
+                    Cell = MakeHexNumber(Mid(Placements, cardno, 1))
+                    If Cell > 0 AndAlso Cell < 17 AndAlso CardGrid.GetValue(Cell) = 0 Then
+                        CardGrid.SetValue(CardValues.GetValue(cardno), Cell)
 
                         AddTotals()
                         k = Check21s()
 
                         ' Busts are counted only on a placement that made no 21.
                         If k = 0 Then
-                            cardspals = cardspals + CheckBusts()
+                            CountBusts = CountBusts + CheckBusts()
                         End If
-                        spin_no = spin_no + k
+                        Count21s = Count21s + k
                         ' Clearing a line lowers the totals of the lines crossing it, and a bust
                         ' line can fall to exactly 21. The loop keeps scoring these until none are
                         ' left.
                         k = Check21s()
                         While k > 0
-                            spin_no = spin_no + k
+                            Count21s = Count21s + k
                             k = Check21s()
                         End While
 
                     Else
-                        cardno = Card_String.Length + 1
+                        cardno = Placements.Length + 1
                     End If
                 Next
-                ListView1.Items.Item(I).SubItems(1).Text = spin_no.ToString
-                ListView1.Items.Item(I).SubItems(2).Text = cardspals.ToString
+                ListView1.Items.Item(I).SubItems(1).Text = Count21s.ToString
+                ListView1.Items.Item(I).SubItems(2).Text = CountBusts.ToString
                 If CB_AntiBlitz.Checked Then
-                    cardno = cardspals - spin_no
+                    Score = CountBusts - Count21s
                 Else
-                    cardno = spin_no - cardspals
+                    Score = Count21s - CountBusts
                 End If
                 ' Array.Clear made every slot Nothing, so each scored player takes the next free
                 ' slot. myarround must hold at least as many slots as there are players.
-                cardspals = Array.IndexOf(myarround, Nothing)
-                myarround.SetValue(ListView1.Items(I).SubItems(0).Text, cardspals)
-                myarround2.SetValue(cardno, cardspals)
+                Slot = Array.IndexOf(myarround, Nothing)
+                myarround.SetValue(ListView1.Items(I).SubItems(0).Text, Slot)
+                myarround2.SetValue(Score, Slot)
             End If
         Next
         ReSort_Points()
@@ -242,23 +242,23 @@ Partial Public Class Form1
     ''' </summary>
     Private Function AddTotals()
         Array.Clear(GridTotals, 0, GridTotals.Length)
-        Dim I, j, cardno, cardval As Integer, myB As Boolean
-        myB = False
+        Dim I, j, cardno, cardval As Integer, HasAce As Boolean
+        HasAce = False
         For I = 1 To 4
             j = 0
-            myB = False
+            HasAce = False
             cardno = 0
             While cardno < 4
                 cardval = CardGrid.GetValue(I + (cardno * 4))
                 If cardval = 1 Then
-                    myB = True
+                    HasAce = True
                 ElseIf cardval > 10 Then
                     cardval = 10
                 End If
                 j = j + cardval
                 cardno = cardno + 1
             End While
-            If myB = True Then
+            If HasAce = True Then
                 If j < 12 Then
                     j = j + 10
                 End If
@@ -267,12 +267,12 @@ Partial Public Class Form1
         Next
         For I = 0 To 3
             j = 0
-            myB = False
+            HasAce = False
             cardno = 1
             While cardno < 5
                 cardval = CardGrid.GetValue(cardno + I * 4)
                 If cardval = 1 Then
-                    myB = True
+                    HasAce = True
                 ElseIf cardval > 10 Then
                     cardval = 10
                 End If
@@ -280,7 +280,7 @@ Partial Public Class Form1
                 cardno = cardno + 1
             End While
 
-            If myB = True Then
+            If HasAce = True Then
                 If j < 12 Then
                     j = j + 10
                 End If
