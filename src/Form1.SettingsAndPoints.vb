@@ -75,21 +75,21 @@ Partial Public Class Form1
         ' Read as text: Mono's LoadFile drops the last line break that the keys below are matched with.
         RTB_Settings.Text = File.ReadAllText(recoverpath & "\Blitz21Host.hsf")
         Dim myStart As Integer
-        Dim mymid As Integer
+        Dim myend As Integer
         myStart = InStr(RTB_Settings.Text, vbLf & "Text Speed = ")
         If myStart > 0 Then
             ' Skips the vbLf. The Mid passes the whole line, key included, up to its line break.
             myStart = myStart + 1
-            mymid = InStr(myStart, RTB_Settings.Text, vbLf) 'myend
-            delay_num.SelectedIndex = MakeNumber(Mid(RTB_Settings.Text, myStart, mymid - myStart))
+            myend = InStr(myStart, RTB_Settings.Text, vbLf)
+            delay_num.SelectedIndex = MakeNumber(Mid(RTB_Settings.Text, myStart, myend - myStart))
         Else
             delay_num.SelectedIndex = 4
         End If
         myStart = InStr(RTB_Settings.Text, vbLf & "ESP Speed = ")
         If myStart > 0 Then
             myStart = myStart + 1
-            mymid = InStr(myStart, RTB_Settings.Text, vbLf) 'myend
-            delay_ESP.SelectedIndex = MakeNumber(Mid(RTB_Settings.Text, myStart, mymid - myStart))
+            myend = InStr(myStart, RTB_Settings.Text, vbLf)
+            delay_ESP.SelectedIndex = MakeNumber(Mid(RTB_Settings.Text, myStart, myend - myStart))
         Else
             delay_ESP.SelectedIndex = 4
         End If
@@ -135,8 +135,8 @@ Partial Public Class Form1
         myStart = InStr(RTB_Settings.Text, vbLf & "Top # Players = ")
         If myStart > 0 Then
             myStart = myStart + 1
-            mymid = InStr(myStart, RTB_Settings.Text, vbLf) 'myend
-            myStart = MakeNumber(Mid(RTB_Settings.Text, myStart, mymid - myStart))
+            myend = InStr(myStart, RTB_Settings.Text, vbLf)
+            myStart = MakeNumber(Mid(RTB_Settings.Text, myStart, myend - myStart))
             ' Only 1 to 100 is applied; anything else leaves the control as it was.
             If myStart > 0 And myStart < 101 Then
                 NUD_ListTopPlayers.Value = myStart
@@ -150,28 +150,28 @@ Partial Public Class Form1
         myStart = InStr(RTB_Settings.Text, vbLf & "Round Length = ")
         If myStart > 0 Then
             myStart = myStart + 1
-            mymid = InStr(myStart, RTB_Settings.Text, vbLf) 'myend
+            myend = InStr(myStart, RTB_Settings.Text, vbLf)
             ' The value must lie within the control's Minimum and Maximum; no range check is done
             ' here.
-            NUD_RoundLength.Value = MakeNumber(Mid(RTB_Settings.Text, myStart, mymid - myStart))
+            NUD_RoundLength.Value = MakeNumber(Mid(RTB_Settings.Text, myStart, myend - myStart))
         End If
         myStart = InStr(RTB_Settings.Text, vbLf & "Countdown = ")
         If myStart > 0 Then
             myStart = myStart + 1
-            mymid = InStr(myStart, RTB_Settings.Text, vbLf) 'myend
-            NUD_CountDown.Value = MakeNumber(Mid(RTB_Settings.Text, myStart, mymid - myStart))
+            myend = InStr(myStart, RTB_Settings.Text, vbLf)
+            NUD_CountDown.Value = MakeNumber(Mid(RTB_Settings.Text, myStart, myend - myStart))
         End If
         myStart = InStr(RTB_Settings.Text, vbLf & "Close at = ")
         If myStart > 0 Then
             myStart = myStart + 1
-            mymid = InStr(myStart, RTB_Settings.Text, vbLf) 'myend
-            NUD_CloseAtRound.Value = MakeNumber(Mid(RTB_Settings.Text, myStart, mymid - myStart))
+            myend = InStr(myStart, RTB_Settings.Text, vbLf)
+            NUD_CloseAtRound.Value = MakeNumber(Mid(RTB_Settings.Text, myStart, myend - myStart))
         End If
         myStart = InStr(RTB_Settings.Text, vbLf & "Repeat Countdown = ")
         If myStart > 0 Then
             myStart = myStart + 1
-            mymid = InStr(myStart, RTB_Settings.Text, vbLf) 'myend
-            NUD_RepCount.Value = MakeNumber(Mid(RTB_Settings.Text, myStart, mymid - myStart))
+            myend = InStr(myStart, RTB_Settings.Text, vbLf)
+            NUD_RepCount.Value = MakeNumber(Mid(RTB_Settings.Text, myStart, myend - myStart))
         End If
 
     End Function

@@ -40,7 +40,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button_DP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_DP.Click
-        Dim redraw, x, r, c As Integer
+        Dim slot, x, r, c As Integer
         Dim TheTimeSpan As TimeSpan
         Dim tex As String
         Dim RndS As String
@@ -113,8 +113,8 @@ Partial Public Class Form1
 
                 ' The winner goes into the first empty slot of AlreadyWon, so the array must have
                 ' one left.
-                redraw = Array.IndexOf(AlreadyWon, Nothing)
-                AlreadyWon.SetValue(ListView1.Items(c).SubItems(0).Text, redraw)
+                slot = Array.IndexOf(AlreadyWon, Nothing)
+                AlreadyWon.SetValue(ListView1.Items(c).SubItems(0).Text, slot)
 
                 DapiESP(ListView1.Items(c).SubItems(0).Text, "You've won a Prize", 5000)
 
